@@ -8,6 +8,55 @@ Imports System.Xml.Serialization
 Namespace ro.calravel.dvsews
     
     '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Web.Services", "4.0.30319.33440"),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Web.Services.WebServiceBindingAttribute(Name:="ErpServiceSoap", [Namespace]:="ANETArtInfo.WebApp.ErpService")>  _
+    Public Class ErpService
+        Inherits System.Web.Services.Protocols.SoapHttpClientProtocol
+        
+        '''<remarks/>
+        Public Event GetArticleInformationCompleted As GetArticleInformationCompletedEventHandler
+        
+        '''<remarks/>
+        Public Event GetDiscountGroupsCompleted As GetDiscountGroupsCompletedEventHandler
+        
+        '''<remarks/>
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("ANETArtInfo.WebApp.ErpService/GetArticleInformation", RequestNamespace:="ANETArtInfo.WebApp.ErpService", ResponseNamespace:="ANETArtInfo.WebApp.ErpService", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
+        Public Function GetArticleInformation(ByVal articleCode As String) As GetBackItems
+            Dim results() As Object = Me.Invoke("GetArticleInformation", New Object() {articleCode})
+            Return CType(results(0),GetBackItems)
+        End Function
+        
+        '''<remarks/>
+        Public Sub GetArticleInformationAsync(ByVal articleCode As String, ByVal userState As Object)
+            Me.InvokeAsync("GetArticleInformation", New Object() {articleCode}, AddressOf Me.OnGetArticleInformationOperationCompleted, userState)
+        End Sub
+        
+        Private Sub OnGetArticleInformationOperationCompleted(ByVal arg As Object)
+            Dim invokeArgs As System.Web.Services.Protocols.InvokeCompletedEventArgs = CType(arg,System.Web.Services.Protocols.InvokeCompletedEventArgs)
+            RaiseEvent GetArticleInformationCompleted(Me, New GetArticleInformationCompletedEventArgs(invokeArgs.Results, invokeArgs.Error, invokeArgs.Cancelled, invokeArgs.UserState))
+        End Sub
+        
+        '''<remarks/>
+        <System.Web.Services.Protocols.SoapDocumentMethodAttribute("ANETArtInfo.WebApp.ErpService/GetDiscountGroups", RequestNamespace:="ANETArtInfo.WebApp.ErpService", ResponseNamespace:="ANETArtInfo.WebApp.ErpService", Use:=System.Web.Services.Description.SoapBindingUse.Literal, ParameterStyle:=System.Web.Services.Protocols.SoapParameterStyle.Wrapped)>  _
+        Public Function GetDiscountGroups(ByVal codeBrand As String) As GetBackDiscounts
+            Dim results() As Object = Me.Invoke("GetDiscountGroups", New Object() {codeBrand})
+            Return CType(results(0),GetBackDiscounts)
+        End Function
+        
+        '''<remarks/>
+        Public Sub GetDiscountGroupsAsync(ByVal codeBrand As String, ByVal userState As Object)
+            Me.InvokeAsync("GetDiscountGroups", New Object() {codeBrand}, AddressOf Me.OnGetDiscountGroupsOperationCompleted, userState)
+        End Sub
+        
+        Private Sub OnGetDiscountGroupsOperationCompleted(ByVal arg As Object)
+            Dim invokeArgs As System.Web.Services.Protocols.InvokeCompletedEventArgs = CType(arg,System.Web.Services.Protocols.InvokeCompletedEventArgs)
+            RaiseEvent GetDiscountGroupsCompleted(Me, New GetDiscountGroupsCompletedEventArgs(invokeArgs.Results, invokeArgs.Error, invokeArgs.Cancelled, invokeArgs.UserState))
+        End Sub
+    End Class
+    
+    '''<remarks/>
     <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.33440"),  _
      System.SerializableAttribute(),  _
      System.Diagnostics.DebuggerStepThroughAttribute(),  _
@@ -118,6 +167,96 @@ Namespace ro.calravel.dvsews
             End Get
             Set
                 Me.discountField = value
+            End Set
+        End Property
+    End Class
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.33440"),  _
+     System.SerializableAttribute(),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="ANETArtInfo.WebApp.ErpService")>  _
+    Public Class Item
+        
+        Private itemCodeField As String
+        
+        Private itemDescriptionField As String
+        
+        Private codeBrandField As String
+        
+        Private discountCodeField As String
+        
+        Private priceField As Decimal
+        
+        '''<remarks/>
+        Public Property ItemCode() As String
+            Get
+                Return Me.itemCodeField
+            End Get
+            Set
+                Me.itemCodeField = value
+            End Set
+        End Property
+        
+        '''<remarks/>
+        Public Property ItemDescription() As String
+            Get
+                Return Me.itemDescriptionField
+            End Get
+            Set
+                Me.itemDescriptionField = value
+            End Set
+        End Property
+        
+        '''<remarks/>
+        Public Property CodeBrand() As String
+            Get
+                Return Me.codeBrandField
+            End Get
+            Set
+                Me.codeBrandField = value
+            End Set
+        End Property
+        
+        '''<remarks/>
+        Public Property DiscountCode() As String
+            Get
+                Return Me.discountCodeField
+            End Get
+            Set
+                Me.discountCodeField = value
+            End Set
+        End Property
+        
+        '''<remarks/>
+        Public Property Price() As Decimal
+            Get
+                Return Me.priceField
+            End Get
+            Set
+                Me.priceField = value
+            End Set
+        End Property
+    End Class
+    
+    '''<remarks/>
+    <System.CodeDom.Compiler.GeneratedCodeAttribute("System.Xml", "4.0.30319.33440"),  _
+     System.SerializableAttribute(),  _
+     System.Diagnostics.DebuggerStepThroughAttribute(),  _
+     System.ComponentModel.DesignerCategoryAttribute("code"),  _
+     System.Xml.Serialization.XmlTypeAttribute([Namespace]:="ANETArtInfo.WebApp.ErpService")>  _
+    Public Class Items
+        
+        Private itemField() As Item
+        
+        '''<remarks/>
+        Public Property Item() As Item()
+            Get
+                Return Me.itemField
+            End Get
+            Set
+                Me.itemField = value
             End Set
         End Property
     End Class
